@@ -334,6 +334,8 @@ Friend Class NumUpDown
                 TextBox1.Hide()
             End If
         ElseIf e.KeyCode = Keys.Escape Then
+            ' Hiding the focused box raises LostFocus, which applies the text: drop the entry first.
+            TextBox1.Text = iValue.ToString
             ValueLabel.Focus() ' focus somewhere else so that the click event is verified again with full time duration
             TextBox1.Hide()
         End If
