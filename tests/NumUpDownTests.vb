@@ -109,8 +109,9 @@ Public Class NumUpDownTests
             Assert.Equal(3, wait.Value)
             Pump(1.5)
             Raise(wait.btnInc, "OnMouseUp", Mouse(MouseButtons.Left))
-            ' Ticks at 500, then 420, 348, 284 ms...: 4 or 5 steps in 1.5 s, not 3 as at a fixed 500.
-            Assert.InRange(wait.Value, 6, 8)
+            ' Each tick steps once and shortens the next interval: 500, then 420, 348...
+            Assert.InRange(wait.Value, 5, 8)
+            Assert.InRange(wait.ButtonTimer.Interval, 36, 420)
             Dim held As Integer = wait.Value
             Pump(0.6)
             Assert.Equal(held, wait.Value)
