@@ -202,6 +202,7 @@ Partial Class Form1
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "Form1"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "MouseClickTimer"
         Me.TopMost = True
         CType(Me.PictureBox10, System.ComponentModel.ISupportInitialize).EndInit()
