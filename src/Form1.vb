@@ -161,7 +161,7 @@ Public Class Form1
 
     Private Function IsKeyPressed(ByVal vKey As System.Windows.Forms.Keys) As Boolean
         ' Bit &H8000 of the result is set while the key is down.
-        Return (GetAsyncKeyState(vKey) And 32768) = 32768
+        Return (GetAsyncKeyState(vKey) And KEY_PRESSED) = KEY_PRESSED
     End Function
 
     Private Sub MouseButtonTimer_Tick(sender As Object, e As EventArgs) Handles MouseButtonTimer.Tick
