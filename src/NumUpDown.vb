@@ -232,7 +232,7 @@ Friend Class NumUpDown
     ''' With the defaults the interval goes 500, 420, 348, 284, 228, 180, 140, 108, 84, 68, 60, 52,
     ''' 44, 36. It stays at 36, because 36 - 8 is not above 30.
     ''' </summary>
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles ButtonTimer.Tick
+    Private Sub ButtonTimer_Tick(sender As Object, e As EventArgs) Handles ButtonTimer.Tick
 
         ' check if value reached .... watch the interval temp subtraction
         If ButtonTimer.Interval - iTimerDecTemp > iTimerMinInt Then
@@ -383,14 +383,14 @@ Friend Class NumUpDown
         End If
     End Sub
 
-    Private Sub Label1_MouseDown(sender As Object, e As MouseEventArgs) Handles ValueLabel.MouseDown
+    Private Sub ValueLabel_MouseDown(sender As Object, e As MouseEventArgs) Handles ValueLabel.MouseDown
         ' set default position for drag change of values
         iMouseStartY = e.Y
         ' Dragging is measured from this press point and start value, not from the previous move.
         iStartValue = iValue
     End Sub
 
-    Private Sub Label1_MouseMove(sender As Object, e As MouseEventArgs) Handles ValueLabel.MouseMove
+    Private Sub ValueLabel_MouseMove(sender As Object, e As MouseEventArgs) Handles ValueLabel.MouseMove
         ' check if dragmode is set
         If bolMouseDrag = False Then Exit Sub
 
