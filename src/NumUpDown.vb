@@ -206,22 +206,22 @@ Friend Class NumUpDown
 
 
         ' get increment value to check if change would fit
-        Dim idata As Integer
+        Dim iChange As Integer
         If bolIncHigh = True Then
-            idata = iIncrementHigh
+            iChange = iIncrementHigh
         Else
-            idata = iIncrement
+            iChange = iIncrement
         End If
 
         If bolInc = True Then
             ' inc if real new value would be smaller than the max value
-            If iValue <= (iMax - idata) Then
-                iValue += idata
+            If iValue <= (iMax - iChange) Then
+                iValue += iChange
             End If
         Else
             ' dec if real new value would be bigger than the min value
-            If iValue >= (iMin + idata) Then
-                iValue -= idata
+            If iValue >= (iMin + iChange) Then
+                iValue -= iChange
             End If
         End If
 
